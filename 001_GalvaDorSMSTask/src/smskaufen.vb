@@ -1,0 +1,225 @@
+Imports System.Data
+
+''' <summary>
+''' Adapter for the smskaufen gateway, using the parameter names id, pw, absender, empfaenger, type,
+''' text and termin.
+''' </summary>
+Public Class smskaufen
+    Implements IService
+
+    ''' <summary>
+    ''' SMSTask.Execute compares ServiceName with this exact string, including the space, so
+    ''' changing it breaks saved tasks.
+    ''' </summary>
+    Private Const strName As String = "SMS Kaufen"
+    ''' <summary>
+    ''' Has no scheme. Web receives it together with the HTTPS flag, and the query parameters follow
+    ''' the trailing "?".
+    ''' </summary>
+    Private Const strURL As String = "www.smskaufen.com/sms/gateway/sms.php?"
+    Private Const strHelp As String = ""
+    Private Const strServiceURL As String = "http://www.smskaufen.com"
+
+    Private dtType As DataTable
+    Private arrType As New ArrayList
+
+    Private strDelay As String = Nothing
+    Private bHTTPS As Boolean
+    Private strPassword As String = Nothing
+    Private strRecipient As String = Nothing
+    Private strSender As String = Nothing
+    Private strText As String = Nothing
+    Private strUsername As String = Nothing
+    Private strType As String = Nothing
+    Private strParameter As String = Nothing
+    Private dtParameter As DataTable
+
+    Public ReadOnly Property Help() As String Implements IService.Help
+        Get
+            Return strHelp
+        End Get
+    End Property
+
+    Public ReadOnly Property ServiceURL() As String Implements IService.ServiceURL
+        Get
+            Return strServiceURL
+        End Get
+    End Property
+
+
+    Public Property Delay() As String Implements IService.Delay
+        Get
+            Return strDelay
+        End Get
+        Set(ByVal Value As String)
+            strDelay = Value
+        End Set
+    End Property
+
+    Public Property HTTPS() As Boolean Implements IService.HTTPS
+        Get
+            Return bHTTPS
+        End Get
+        Set(ByVal Value As Boolean)
+            bHTTPS = Value
+        End Set
+    End Property
+
+    Public ReadOnly Property Name() As String Implements IService.Name
+        Get
+            Return strName
+        End Get
+    End Property
+
+    Public Property Password() As String Implements IService.Password
+        Get
+            Return strPassword
+        End Get
+        Set(ByVal Value As String)
+            strPassword = Value
+        End Set
+    End Property
+
+    Public Property Recipient() As String Implements IService.Recipient
+        Get
+            Return strRecipient
+        End Get
+        Set(ByVal Value As String)
+            strRecipient = Value
+        End Set
+    End Property
+
+    Public Property Sender() As String Implements IService.Sender
+        Get
+            Return strSender
+        End Get
+        Set(ByVal Value As String)
+            strSender = Value
+        End Set
+    End Property
+
+    Public Property Text() As String Implements IService.Text
+        Get
+            Return strText
+        End Get
+        Set(ByVal Value As String)
+            strText = Value
+        End Set
+    End Property
+
+    Public ReadOnly Property Types() As SMSType Implements IService.Types
+        Get
+            Dim typeList As New SMSType
+            ' The single entry sets the Sender flag to True, unlike SMS4 and TeamMessage.
+            typeList.Add("", "Standard", "160", True)
+            Return typeList
+        End Get
+    End Property
+
+    Public ReadOnly Property URL() As String Implements IService.URL
+        Get
+            Return strURL
+        End Get
+    End Property
+
+    Public Property Username() As String Implements IService.Username
+        Get
+            Return strUsername
+        End Get
+        Set(ByVal Value As String)
+            strUsername = Value
+        End Set
+    End Property
+    Public Property Type() As String Implements IService.Type
+        Get
+            Return strType
+        End Get
+        Set(ByVal Value As String)
+            strType = Value
+        End Set
+    End Property
+
+    Public Property Parameter() As String Implements IService.Parameter
+        Get
+            Return strParameter
+        End Get
+        Set(ByVal Value As String)
+            strParameter = Value
+        End Set
+    End Property
+
+    ''' <summary>
+    ''' Lists no option names. Extras can still arrive through Parameter.
+    ''' </summary>
+    Public ReadOnly Property AdditionalParameter() As DataTable Implements IService.AdditionalParameter
+        Get
+            Dim ap As New AdditionalParameter
+
+            Return ap.Get
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' Appends the Name/Value rows from Parameter after the fixed parameters, and adds nothing when
+    ''' Parameter is Nothing. Deserialization and the cast sit outside the Try, so their exceptions
+    ''' reach Send or Info. A row error is caught and ends the loop.
+    ''' </summary>
+    Private Sub SetParameter(ByRef w As Web)
+
+        If Not IsNothing(Parameter) Then
+            dtParameter = CType(Services.DeserializeObject(Parameter), DataTable)
+            Try
+                If Not IsNothing(dtParameter) Then
+                    For Each dr As DataRow In dtParameter.Rows
+                        w.AddParameter(dr("Name"), dr("Value"), False)
+                    Next
+                End If
+            Catch ex As Exception
+            End Try
+        End If
+
+    End Sub
+
+    Public Function Send() As Object Implements IService.Send
+
+        Dim w As New Web(URL, HTTPS)
+
+        w.AddParameter("id", Username, False)
+        w.AddParameter("pw", Password, False)
+        w.AddParameter("absender", Sender, False)
+        w.AddParameter("empfaenger", Recipient, False)
+        ' Type is sent even though Types lists one entry, and Delay goes out as termin with no
+        ' format check.
+        w.AddParameter("type", Type, False)
+        ' text is the only parameter added with True as the third argument.
+        w.AddParameter("text", Text, True)
+        w.AddParameter("termin", Delay, False)
+
+        SetParameter(w)
+
+        Send = w.Request
+
+    End Function
+
+    ''' <summary>
+    ''' Builds the same request as Send but returns w.URL and never calls Request.
+    ''' </summary>
+    Public Function Info() As Object Implements IService.Info
+
+        Dim w As New Web(URL, HTTPS)
+
+        w.AddParameter("id", Username, False)
+        w.AddParameter("pw", Password, False)
+        w.AddParameter("absender", Sender, False)
+        w.AddParameter("empfaenger", Recipient, False)
+        w.AddParameter("type", Type, False)
+        w.AddParameter("text", Text, True)
+        w.AddParameter("termin", Delay, False)
+
+        SetParameter(w)
+
+        Info = w.URL
+
+    End Function
+
+End Class
