@@ -213,8 +213,8 @@ Public Class SMSTaskForm
 
     Private Sub SetHelp()
         lblServiceName.Text = Service.Name
-        linkServiceURL.Text = ServiceURL
-        ServiceURL = ServiceURL
+        linkServiceURL.Text = Service.ServiceURL
+        ServiceURL = Service.ServiceURL
     End Sub
 #End Region
 
