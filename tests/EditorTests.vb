@@ -38,6 +38,24 @@ Public Class EditorTests
         services.SelectedIndex = services.Items.IndexOf(service)
     End Sub
 
+    ''' <summary>
+    ''' Clicks the button and gives the text of the message box that it opens (Mono's own form), closing it.
+    ''' </summary>
+    Private Shared Function Message(ByVal form As Form, ByVal button As String) As String
+        Dim shown As String = Nothing
+        Using timer As New Timer With {.Interval = 100}
+            AddHandler timer.Tick, Sub()
+                                       For Each box In Application.OpenForms.Cast(Of Form).Where(Function(f) f IsNot form).ToList()
+                                           shown = CStr(box.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(box))
+                                           box.Close()
+                                       Next
+                                   End Sub
+            timer.Start()
+            Find(Of Button)(form, button).PerformClick()
+        End Using
+        Return shown
+    End Function
+
     Private Function Saved(ByVal name As String) As Object
         Return taskHost.Properties(name).GetValue(taskHost)
     End Function
@@ -121,6 +139,28 @@ Public Class EditorTests
             Assert.True(sender.Enabled)
             Assert.Equal("1390", left.Text)
             Assert.Equal(Color.LightGray, left.BackColor)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub TestSendsNowThroughTheChosenServiceAndShowsTheReply()
+        Using gateway As New GatewayListener, form = Open()
+            Choose(form, "SMS77")
+            Find(Of TextBox)(form, "txtRufnummer").Text = "0170123"
+            Find(Of TextBox)(form, "txtSMSText").Text = "Hi"
+            Dim reply = "http://gateway.sms77.de/?to=0170123&type=basicplus&text=Hi"
+            Assert.Equal(reply, Message(form, "btnTest"))
+            Assert.Equal({reply}, gateway.Requests)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub InfoShowsTheChosenServicesInfo()
+        Using gateway As New GatewayListener, form = Open()
+            Choose(form, "SMS4")
+            Find(Of TextBox)(form, "txtRufnummer").Text = "0170123"
+            Assert.Equal("HTTP://www.sms4.de/cgi-bin/sms_out.pl?handynr=0170123", Message(form, "btnInfo"))
+            Assert.Empty(gateway.Requests)
         End Using
     End Sub
 End Class
