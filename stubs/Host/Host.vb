@@ -37,7 +37,6 @@ Module Host
 
         Dim designer As New Designer
         If Not args.Contains("--run") Then
-            Application.EnableVisualStyles()
             Dim ui As New SMSTaskUI
             ui.Initialize(taskHost, designer)
             If CType(ui.GetView(), Form).ShowDialog() <> DialogResult.OK Then Return 0
