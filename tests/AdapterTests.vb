@@ -67,6 +67,7 @@ Public Class AdapterTests
 
     <Fact>
     Public Sub AGatewayThatCannotBeReachedGivesNothing()
+        ' The proxy is left pointing at a listener that has stopped, so no gateway answers.
         Using gateway As New GatewayListener
         End Using
         Assert.Null(Adapter("SMS77").Send())
