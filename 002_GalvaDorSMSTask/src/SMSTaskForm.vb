@@ -152,7 +152,7 @@ Public Class SMSTaskForm
         cbServices.DataSource = Services.Names
 
         Try
-            If IsNothing(m_taskHost.Properties("Name").GetValue(m_taskHost)) = False Then
+            If IsNothing(m_taskHost.Properties("ServiceName").GetValue(m_taskHost)) = False Then
                 cbServices.SelectedIndex = cbServices.Items.IndexOf(m_taskHost.Properties("ServiceName").GetValue(m_taskHost))
                 ' Matches the "Value" column that cbServices_SelectedIndexChanged set as
                 ' ValueMember.
