@@ -149,7 +149,7 @@ Public Class Clickatell
             Try
                 If Not IsNothing(dtParameter) Then
                     For Each r As DataRow In dtParameter.Rows
-                        w.AddParameter(CStr(r("Name")), CStr(r("Value")), False)
+                        w.AddParameter(r("Name").ToString, r("Value").ToString, False)
                     Next
                 End If
             Catch ex As Exception
@@ -159,10 +159,10 @@ Public Class Clickatell
 
     Public Function Info() As Object Implements IService.Info
         Dim w As Web = New Web(URL, HTTPS)
-        w.AddParameter("user", Username, False)
-        w.AddParameter("password", Password, False)
-        w.AddParameter("from", Sender, False)
-        w.AddParameter("to", Recipient, False)
+        w.AddParameter("user", Username, True)
+        w.AddParameter("password", Password, True)
+        w.AddParameter("from", Sender, True)
+        w.AddParameter("to", Recipient, True)
         w.AddParameter("type", Type, False)
         w.AddParameter("text", Text, True)
         w.AddParameter("deliv_time", Delay, False)
@@ -173,10 +173,10 @@ Public Class Clickatell
     Public Function Send() As Object Implements IService.Send
         Dim w As Web = New Web(URL, HTTPS)
 
-        w.AddParameter("user", Username, False)
-        w.AddParameter("password", Password, False)
-        w.AddParameter("from", Sender, False)
-        w.AddParameter("to", Recipient, False)
+        w.AddParameter("user", Username, True)
+        w.AddParameter("password", Password, True)
+        w.AddParameter("from", Sender, True)
+        w.AddParameter("to", Recipient, True)
         w.AddParameter("type", Type, False)
         w.AddParameter("text", Text, True)
         w.AddParameter("deliv_time", Delay, False)

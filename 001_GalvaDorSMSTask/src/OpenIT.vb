@@ -155,7 +155,7 @@ Public Class OpenIT
             Try
                 If Not IsNothing(dtParameter) Then
                     For Each r As DataRow In dtParameter.Rows
-                        w.AddParameter(CStr(r("Name")), CStr(r("Value")), False)
+                        w.AddParameter(r("Name").ToString, r("Value").ToString, False)
                     Next
                 End If
             Catch ex As Exception
@@ -165,10 +165,10 @@ Public Class OpenIT
 
     Public Function Info() As Object Implements IService.Info
         Dim w As Web = New Web(URL, HTTPS)
-        w.AddParameter("user", Username, False)
-        w.AddParameter("pass", Password, False)
-        w.AddParameter("orig", Sender, False)
-        w.AddParameter("dest", Recipient, False)
+        w.AddParameter("user", Username, True)
+        w.AddParameter("pass", Password, True)
+        w.AddParameter("orig", Sender, True)
+        w.AddParameter("dest", Recipient, True)
         w.AddParameter("type", Type, False)
         w.AddParameter("data", Text, True)
         w.AddParameter("start_date", Delay, False)
@@ -180,10 +180,10 @@ Public Class OpenIT
     Public Function Send() As Object Implements IService.Send
         Dim w As Web = New Web(URL, HTTPS)
 
-        w.AddParameter("user", Username, False)
-        w.AddParameter("pass", Password, False)
-        w.AddParameter("orig", Sender, False)
-        w.AddParameter("dest", Recipient, False)
+        w.AddParameter("user", Username, True)
+        w.AddParameter("pass", Password, True)
+        w.AddParameter("orig", Sender, True)
+        w.AddParameter("dest", Recipient, True)
         w.AddParameter("type", Type, False)
         w.AddParameter("data", Text, True)
         w.AddParameter("start_date", Delay, False)

@@ -178,7 +178,7 @@ Public Class SMS4
                 If Not IsNothing(dtParameter) Then
                     For Each dr As DataRow In dtParameter.Rows
                         ' Row names are not checked against user, pwd, handynr or text.
-                        w.AddParameter(dr("Name"), dr("Value"), False)
+                        w.AddParameter(dr("Name").ToString, dr("Value").ToString, False)
                     Next
                 End If
             Catch ex As Exception
@@ -191,10 +191,9 @@ Public Class SMS4
 
         Dim w As New Web(URL, HTTPS)
 
-        w.AddParameter("user", Username, False)
-        w.AddParameter("pwd", Password, False)
-        w.AddParameter("handynr", Recipient, False)
-        ' text is the only parameter added with True as the third argument.
+        w.AddParameter("user", Username, True)
+        w.AddParameter("pwd", Password, True)
+        w.AddParameter("handynr", Recipient, True)
         w.AddParameter("text", Text, True)
 
         SetParameter(w)
@@ -210,9 +209,9 @@ Public Class SMS4
 
         Dim w As New Web(URL, HTTPS)
 
-        w.AddParameter("user", Username, False)
-        w.AddParameter("pwd", Password, False)
-        w.AddParameter("handynr", Recipient, False)
+        w.AddParameter("user", Username, True)
+        w.AddParameter("pwd", Password, True)
+        w.AddParameter("handynr", Recipient, True)
         w.AddParameter("text", Text, True)
 
         SetParameter(w)

@@ -175,7 +175,7 @@ Public Class SMS77
             Try
                 If Not IsNothing(dtParameter) Then
                     For Each dr As DataRow In dtParameter.Rows
-                        w.AddParameter(dr("Name"), dr("Value"), False)
+                        w.AddParameter(dr("Name").ToString, dr("Value").ToString, False)
                     Next
                 End If
             Catch ex As Exception
@@ -188,13 +188,12 @@ Public Class SMS77
 
         Dim w As New Web(URL, HTTPS)
 
-        w.AddParameter("u", Username, False)
-        w.AddParameter("p", Password, False)
-        w.AddParameter("from", Sender, False)
-        w.AddParameter("to", Recipient, False)
+        w.AddParameter("u", Username, True)
+        w.AddParameter("p", Password, True)
+        w.AddParameter("from", Sender, True)
+        w.AddParameter("to", Recipient, True)
         ' Type and Delay go out as stored, with no check against Types or any date format.
         w.AddParameter("type", Type, False)
-        ' text is the only parameter added with True as the third argument.
         w.AddParameter("text", Text, True)
         w.AddParameter("delay", Delay, False)
 
@@ -211,10 +210,10 @@ Public Class SMS77
 
         Dim w As New Web(URL, HTTPS)
 
-        w.AddParameter("u", Username, False)
-        w.AddParameter("p", Password, False)
-        w.AddParameter("from", Sender, False)
-        w.AddParameter("to", Recipient, False)
+        w.AddParameter("u", Username, True)
+        w.AddParameter("p", Password, True)
+        w.AddParameter("from", Sender, True)
+        w.AddParameter("to", Recipient, True)
         w.AddParameter("type", Type, False)
         w.AddParameter("text", Text, True)
         w.AddParameter("delay", Delay, False)

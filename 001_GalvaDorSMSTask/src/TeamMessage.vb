@@ -169,7 +169,7 @@ Public Class TeamMessage
             Try
                 If Not IsNothing(dtParameter) Then
                     For Each dr As DataRow In dtParameter.Rows
-                        w.AddParameter(dr("Name"), dr("Value"), False)
+                        w.AddParameter(dr("Name").ToString, dr("Value").ToString, False)
                     Next
                 End If
             Catch ex As Exception
@@ -185,8 +185,8 @@ Public Class TeamMessage
 
         Dim w As New Web(URL, HTTPS)
 
-        w.AddParameter("tm", Username, False)
-        w.AddParameter("fm", Password, False)
+        w.AddParameter("tm", Username, True)
+        w.AddParameter("fm", Password, True)
         SetParameter(w)
 
         Return w.Request
@@ -196,13 +196,12 @@ Public Class TeamMessage
 
         Dim w As New Web(URL, HTTPS)
 
-        w.AddParameter("tm", Username, False)
-        w.AddParameter("fm", Password, False)
-        w.AddParameter("fsms", Sender, False)
-        w.AddParameter("tsms", Recipient, False)
+        w.AddParameter("tm", Username, True)
+        w.AddParameter("fm", Password, True)
+        w.AddParameter("fsms", Sender, True)
+        w.AddParameter("tsms", Recipient, True)
         w.AddParameter("SMSType", Type, False)
-        ' msg is the only parameter added with True as the third argument. Delay goes out as date
-        ' without a format check.
+        ' Delay goes out as date without a format check.
         w.AddParameter("msg", Text, True)
         w.AddParameter("date", Delay, False)
         SetParameter(w)

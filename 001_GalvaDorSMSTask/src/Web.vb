@@ -66,9 +66,9 @@ Public Class Web
         Dim strResponse As String = Nothing
         Try
             Dim MyRequest As HttpWebRequest = CType(HttpWebRequest.Create(URL), HttpWebRequest)
-            Dim MyResponse As HttpWebResponse = CType(MyRequest.GetResponse(), HttpWebResponse)
-            Dim ResponseReader As New IO.StreamReader(MyResponse.GetResponseStream(), System.Text.Encoding.UTF8)
-            strResponse = ResponseReader.ReadToEnd()
+            Using MyResponse As HttpWebResponse = CType(MyRequest.GetResponse(), HttpWebResponse), ResponseReader As New IO.StreamReader(MyResponse.GetResponseStream(), System.Text.Encoding.UTF8)
+                strResponse = ResponseReader.ReadToEnd()
+            End Using
         Catch ex As Exception
 
         End Try

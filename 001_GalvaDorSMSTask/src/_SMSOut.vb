@@ -174,7 +174,7 @@ Public Class _SMSOut
             Try
                 If Not IsNothing(dtParameter) Then
                     For Each dr As DataRow In dtParameter.Rows
-                        w.AddParameter(dr("Name"), dr("Value"), False)
+                        w.AddParameter(dr("Name").ToString, dr("Value").ToString, False)
                     Next
                 End If
             Catch ex As Exception
@@ -191,8 +191,8 @@ Public Class _SMSOut
 
         Dim w As New Web(URL, HTTPS)
 
-        w.AddParameter("Username", Username, False)
-        w.AddParameter("Password", Password, False)
+        w.AddParameter("Username", Username, True)
+        w.AddParameter("Password", Password, True)
         w.AddParameter("GetAccountData", 1, False)
         SetParameter(w)
 
@@ -204,13 +204,12 @@ Public Class _SMSOut
 
         Dim w As New Web(URL, HTTPS)
 
-        w.AddParameter("Username", Username, False)
-        w.AddParameter("Password", Password, False)
+        w.AddParameter("Username", Username, True)
+        w.AddParameter("Password", Password, True)
         ' Sender goes out as AltDisplayText and Delay as SendDateTime, both unchecked.
-        w.AddParameter("AltDisplayText", Sender, False)
-        w.AddParameter("SMSTo", Recipient, False)
+        w.AddParameter("AltDisplayText", Sender, True)
+        w.AddParameter("SMSTo", Recipient, True)
         w.AddParameter("SMSType", Type, False)
-        ' SMSText is the only parameter added with True as the third argument.
         w.AddParameter("SMSText", Text, True)
         w.AddParameter("SendDateTime", Delay, False)
 

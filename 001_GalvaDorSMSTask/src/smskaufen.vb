@@ -171,7 +171,7 @@ Public Class smskaufen
             Try
                 If Not IsNothing(dtParameter) Then
                     For Each dr As DataRow In dtParameter.Rows
-                        w.AddParameter(dr("Name"), dr("Value"), False)
+                        w.AddParameter(dr("Name").ToString, dr("Value").ToString, False)
                     Next
                 End If
             Catch ex As Exception
@@ -184,14 +184,13 @@ Public Class smskaufen
 
         Dim w As New Web(URL, HTTPS)
 
-        w.AddParameter("id", Username, False)
-        w.AddParameter("pw", Password, False)
-        w.AddParameter("absender", Sender, False)
-        w.AddParameter("empfaenger", Recipient, False)
+        w.AddParameter("id", Username, True)
+        w.AddParameter("pw", Password, True)
+        w.AddParameter("absender", Sender, True)
+        w.AddParameter("empfaenger", Recipient, True)
         ' Type is sent even though Types lists one entry, and Delay goes out as termin with no
         ' format check.
         w.AddParameter("type", Type, False)
-        ' text is the only parameter added with True as the third argument.
         w.AddParameter("text", Text, True)
         w.AddParameter("termin", Delay, False)
 
@@ -208,10 +207,10 @@ Public Class smskaufen
 
         Dim w As New Web(URL, HTTPS)
 
-        w.AddParameter("id", Username, False)
-        w.AddParameter("pw", Password, False)
-        w.AddParameter("absender", Sender, False)
-        w.AddParameter("empfaenger", Recipient, False)
+        w.AddParameter("id", Username, True)
+        w.AddParameter("pw", Password, True)
+        w.AddParameter("absender", Sender, True)
+        w.AddParameter("empfaenger", Recipient, True)
         w.AddParameter("type", Type, False)
         w.AddParameter("text", Text, True)
         w.AddParameter("termin", Delay, False)
