@@ -148,7 +148,6 @@ Public Class SMSTask
                                         ByVal componentEvents As IDTSComponentEvents, _
                                         ByVal log As IDTSLogging) As DTSExecResult
 
-        Dim bTaskValid As Boolean = True
         If MyBase.Validate(connections, variableDispenser, componentEvents, log) <> DTSExecResult.Success Then
             componentEvents.FireError(0, "SMSTask", "Base validation failed", "", 0)
             Return DTSExecResult.Failure
